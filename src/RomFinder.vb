@@ -107,7 +107,7 @@ Public Class RomFinder
         End If
 
 
-        m_drv = System.IO.Path.GetPathRoot(Environment.GetFolderPath(Environment.SpecialFolder.System)) 'Returns drive letter for root install.
+        m_drv = System.IO.Path.GetPathRoot(Environment.GetFolderPath(Environment.SpecialFolder.System) & Path.DirectorySeparatorChar) 'Returns drive letter for root install.
         ' unrar.dll must sit beside the program and is checked before any RAR is opened.
         If File.Exists(m_dll) = False Then
             MessageBox.Show("Missing Install File: UnRar.dll" & vbCrLf & vbCrLf & "Please Reinstall the Program", "Missing dll File")
