@@ -185,7 +185,8 @@ Public Class RomFinder
                     MsgBox("This Folder Does Not Contain Any Roms") 'If no .zip files in folder loop and choose a new one.
                 End If
             Else 'User Clicked Cancel Only
-                ' After a cancel, lblFolder may still show the last folder that held no roms.
+                ' After a cancel, lblFolder shows again the folder it showed before the dialog.
+                lblFolder.Text = m_tmpfolder
                 Exit Sub 'Exit function if the user clicks cancel.
             End If
         Loop
@@ -224,6 +225,7 @@ Public Class RomFinder
                                 End If
                                 'Process each Rom within the archive
                             Next
+                            z.Dispose()
                         End If
                     Else
                         If IsRar(z_path) Then
@@ -380,7 +382,9 @@ Public Class RomFinder
                     If z1.ContainsEntry("update.evo") Then
                         mfiletocopy = "update.evo"
                         mCopyPath = lblCPath.Text
+                        mCopyMode = 0
                     End If
+                    z1.Dispose()
                     marchive = mFileBrowser.FileName
                 Else
                     If IsRar(marchive) Then
@@ -398,6 +402,7 @@ Public Class RomFinder
                         If zitem.Contains("update.evo") Then
                             mfiletocopy = "update.evo"
                             mCopyPath = lblCPath.Text
+                            mCopyMode = 0
                         End If
                         marchive = mFileBrowser.FileName
                     End If
@@ -438,6 +443,7 @@ Public Class RomFinder
                         mfiletocopy = "user.evoCheats"
                         mCopyPath = lblCPath.Text & "CycloDS\"
                     End If
+                    z1.Dispose()
                 Else
                     If IsRar(marchive) Then
                         Dim r As New RARNET.Decompressor(marchive)
@@ -553,6 +559,7 @@ Public Class RomFinder
                     End If
 
                 Next
+                z1.Dispose()
             End If
 
             If mCopyMode = 2 Then
@@ -585,7 +592,9 @@ Public Class RomFinder
                     Try
                         File.Delete(x_file)
                     Catch ex As Exception
+                        mfreespace = mfreespace - My.Computer.FileSystem.GetFileInfo(x_file).Length
                         MsgBox(ex.Message)
+                        Exit Sub
                     End Try
                     ' The entry is removed by the selected text, and this happens before RemoveAt
                     ' because RemoveAt clears the selection.

@@ -36,6 +36,7 @@ Public Class RomFinderTests
         f.btnOpenFolder.PerformClick()
         Assert.Matches("^Browse For Folder: [^|]* \| [^|]*: This Folder Does Not Contain Any Roms \| Browse For Folder: $", Said())
         Assert.Equal(two, DS_Catalog.My.Settings.sArchivePath)
+        Assert.Equal(two, f.lblFolder.Text)
     End Sub
 
     <Fact> Sub ArchiveListSortsAndShowsTheSelectedRom()
@@ -172,11 +173,15 @@ Public Class RomFinderTests
         Zip(Path.Combine(updates, "dstwo.zip"), "_dstwo/dstwo.nds", 100)
         Zip(Path.Combine(updates, "evo.zip"), "update.evo", 200)
         Zip(Path.Combine(updates, "other.zip"), "readme.txt", 1)
+        Zip(Path.Combine(updates, "both.zip"), "_dstwo/dstwo.nds", 100, "update.evo", 300)
         Dim f As RomFinder = Start(Roms(), cart)
         Assert.EndsWith("Firmware Has Been Updated on Cart", Open(f, f.btnUpdate, Path.Combine(updates, "dstwo.zip")))
         Assert.Equal(100, New FileInfo(cart & "_dstwo/dstwo.nds").Length)
         Assert.EndsWith("Firmware Has Been Updated on Cart", Open(f, f.btnUpdate, Path.Combine(updates, "evo.zip")))
         Assert.Equal(200, New FileInfo(cart & "update.evo").Length)
+        Assert.EndsWith("Firmware Has Been Updated on Cart", Open(f, f.btnUpdate, Path.Combine(updates, "both.zip")))
+        Assert.Equal(300, New FileInfo(cart & "update.evo").Length)
+        Assert.False(File.Exists(cart & "dstwo.nds"))
         Assert.EndsWith("Firmware Has Been Updated on Cart", Open(f, f.btnUpdate, Data("dstwo.rar")))
         Assert.Equal(700, New FileInfo(cart & "_dstwo/dstwo.nds").Length)
         Assert.EndsWith("Update Has Failed, Check Selected File", Open(f, f.btnUpdate, Path.Combine(updates, "other.zip")))
