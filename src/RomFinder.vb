@@ -92,16 +92,16 @@ Public Class RomFinder
         Me.BackColor = System.Drawing.Color.Beige 'Defailt Color
         'Check ScreenResolution
         Dim s As String
-        Dim i1t As Integer 'Screen Resolution Width
-        Dim i2t As Integer 'Screen Resolution Height
+        Dim iWidth As Integer 'Screen Resolution Width
+        Dim iHeight As Integer 'Screen Resolution Height
         s = ScreenResolution()
         Dim v As Integer = s.IndexOf(",")
         ' "1280,800" gives v = 4, so the width is Left 4 = "1280" and the height is Right(8 - 4 -
         ' 1) = "800".
-        i1t = CInt(Val(Strings.Left(s, v)))
-        i2t = CInt(Val(Strings.Right(s, Len(s) - v - 1)))
+        iWidth = CInt(Val(Strings.Left(s, v)))
+        iHeight = CInt(Val(Strings.Right(s, Len(s) - v - 1)))
         ' A width under 1024 or a height under 600 ends the program before any settings are read.
-        If i1t < 1024 Or i2t < 600 Then 'If screen Resolution less than set height/width then quit
+        If iWidth < 1024 Or iHeight < 600 Then 'If screen Resolution less than set height/width then quit
             MessageBox.Show("Sorry, Your Screen Resolution MUST be 1024x768 or Higher" & vbCrLf & "Program Menus Will Not Be Visible in a Lower Res" & vbCrLf & "Please Change Your Display Settings", "Invalid Screen Resolution")
             Environment.Exit(1)
         End If
