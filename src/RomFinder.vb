@@ -19,7 +19,7 @@ Public Class RomFinder
     Dim mcart As System.IO.DriveInfo 'Type System.IO to access freespace on drive
     Dim mfreespace As Int64    'freespace on cart
     Dim i As Int32 = 0
-    Dim m_dbfile As String = "" 'Name of database file and Path
+    Dim m_romfolder As String = "" 'Folder that holds the rom archives
     Dim m_found As Int32 = 1    'Initialize for searching file dir.
     Dim m_tmpfolder As String = ""
     Dim z_path As String        'Archive Path
@@ -138,8 +138,8 @@ Public Class RomFinder
             ' reported by the message box in GetRoms.
             ReadFolder()
         Else
-            m_dbfile = My.Settings.sArchivePath
-            lblFolder.Text = m_dbfile
+            m_romfolder = My.Settings.sArchivePath
+            lblFolder.Text = m_romfolder
             GetRoms()
         End If
         If My.Settings.sCartPath <> String.Empty Then
@@ -151,10 +151,10 @@ Public Class RomFinder
             Else
             End If
         End If
-        mFileBrowser.InitialDirectory = m_dbfile
+        mFileBrowser.InitialDirectory = m_romfolder
         ' The label is reset to the accepted folder, so it is blank on first start if no folder
         ' with roms was chosen.
-        lblFolder.Text = m_dbfile
+        lblFolder.Text = m_romfolder
         lblFolder.Visible = True
         tbCRom.ReadOnly = True
         tbCRom.BackColor = Color.White
@@ -179,8 +179,8 @@ Public Class RomFinder
                 lblFolder.Text = mFolderBrowser.SelectedPath
                 GetRoms()
                 If m_found = 0 Then
-                    m_dbfile = mFolderBrowser.SelectedPath
-                    My.Settings.sArchivePath = m_dbfile
+                    m_romfolder = mFolderBrowser.SelectedPath
+                    My.Settings.sArchivePath = m_romfolder
                 Else
                     MsgBox("This Folder Does Not Contain Any Roms") 'If no .zip files in folder loop and choose a new one.
                 End If
