@@ -815,7 +815,7 @@ Public Class RomFinder
         End If
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnDefaults.Click
+    Private Sub btnDefaults_Click(sender As Object, e As EventArgs) Handles btnDefaults.Click
         If frmDefaults.Visible = False Then frmDefaults.ShowDialog()
     End Sub
 

@@ -18,7 +18,7 @@ Public Class frmDefaults
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnColor.Click
+    Private Sub btnColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnColor.Click
 
         ' Cancelling the dialog leaves every color unchanged.
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
