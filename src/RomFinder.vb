@@ -18,12 +18,10 @@ Public Class RomFinder
     Dim mCopyPath As String   'Path to move file(s) to.
     Dim mcart As System.IO.DriveInfo 'Type System.IO to access freespace on drive
     Dim mfreespace As Int64    'freespace on cart
-    Dim i As Int32 = 0
     Dim m_romfolder As String = "" 'Folder that holds the rom archives
     Dim m_found As Int32 = 1    'Initialize for searching file dir.
     Dim m_tmpfolder As String = ""
     Dim z_path As String        'Archive Path
-    Dim t_path As String
     Dim mIgnoreMe As Boolean = False
 
     ''' <summary>
@@ -199,7 +197,6 @@ Public Class RomFinder
             Dim fi As System.IO.FileInfo
             For Each fi In aryFi
                 If fi.Name <> "." And fi.Name <> ".." Then 'Skip directories that are not files
-                    Dim path As String = fi.Name
                     z_path = lblFolder.Text & "\" & fi.Name
                     If UCase(Strings.Right(z_path, 4)) = ".ZIP" Then
                         If Ionic.Zip.ZipFile.IsZipFile(z_path) Then
